@@ -1,0 +1,35 @@
+Imports ElsaVel.com.draverix.sms
+
+Module Module1
+
+    Public PSLSMS As PSLSMSServices = New PSLSMSServices
+    Public Username, Password As String
+    Public AccountID, AccountName, Email, DefaultFrom, LoginFailed As String
+    Public formLogin, formCreate, formMain As Form
+    Public ESC As Boolean
+    Public MSGBoxTitle As String
+    Public LastFrom, LastTo As String
+    Public FROMDate, TODate As Date
+
+    Public Function ExtractError(ByVal MSG As String) As String
+        On Error Resume Next
+
+        If Mid(MSG, 1, 7) = "Error [" Then
+            MSG = Mid(MSG, 8)
+            MSG = Mid(MSG, 1, Len(MSG) - 1)
+            ExtractError = MSG
+        Else
+            ExtractError = ""
+        End If
+
+    End Function
+
+    Public Sub SystemError(ByVal Proc As String)
+
+        MsgBox("System Error: " & vbCrLf & vbCrLf & Err.Description & vbCrLf & vbCrLf & _
+            "FROM: " & Proc, MsgBoxStyle.Critical, MSGBoxTitle)
+
+    End Sub
+
+
+End Module
