@@ -100,11 +100,11 @@ Friend Module Harness
     End Sub
 
     ' An action that logs in on the login dialog.
-    Friend Function LogIn(ByVal user As String, Optional ByVal password As String = "pw") As Action(Of Form)
+    Friend Function LogIn(ByVal user As String) As Action(Of Form)
         Return Sub(f)
                    Dim dialog As frmLogin = CType(f, frmLogin)
                    dialog.txtUser.Text = user
-                   dialog.txtPassword.Text = password
+                   dialog.txtPassword.Text = "pw"
                    dialog.btnLogin.PerformClick()
                End Sub
     End Function
