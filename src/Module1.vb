@@ -24,6 +24,16 @@ Module Module1
 
     End Function
 
+    ' The stored password is encrypted for the current user (DPAPI), so the settings never hold it
+    ' in plain text.
+    Public Function Protect(ByVal Value As String) As String
+        Protect = Convert.ToBase64String(ProtectedData.Protect(Text.Encoding.UTF8.GetBytes(Value), Nothing, DataProtectionScope.CurrentUser))
+    End Function
+
+    Public Function Unprotect(ByVal Value As String) As String
+        Unprotect = Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(Value), Nothing, DataProtectionScope.CurrentUser))
+    End Function
+
     Public Sub SystemError(ByVal Proc As String)
 
         MsgBox("System Error: " & vbCrLf & vbCrLf & Err.Description & vbCrLf & vbCrLf & _

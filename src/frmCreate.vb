@@ -40,7 +40,7 @@ Public Class frmCreate
             ' The login is stored only after the service accepts the account, so a failed attempt
             ' leaves any earlier stored login unchanged.
             SaveSetting("SMSServer", "Settings", "UserName", Username)
-            SaveSetting("SMSServer", "Settings", "Password", Password)
+            SaveSetting("SMSServer", "Settings", "Password", Protect(Password))
             MsgBox("Account created successfully", 64, MSGBoxTitle)
             LastFrom = DefaultFrom
             ' ESC tells apart a completed sign-up (False) from a cancel (True).
@@ -51,6 +51,7 @@ Public Class frmCreate
         Exit Sub
 
 ErrHandler:
+        Cursor = System.Windows.Forms.Cursors.Arrow
         SystemError("btnCreate_Click")
     End Sub
 

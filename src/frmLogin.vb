@@ -38,6 +38,7 @@ Public Class frmLogin
         Exit Function
 
 L0:
+        Cursor = Cursors.Arrow
         SystemError("Login")
 
     End Function
@@ -65,10 +66,10 @@ L0:
         Username = txtUser.Text.Trim()
         Password = txtPassword.Text.Trim()
 
-        SaveSetting("SMSServer", "Settings", "UserName", Username)
-        SaveSetting("SMSServer", "Settings", "Password", Password)
-
-        Login()
+        If Login() Then
+            SaveSetting("SMSServer", "Settings", "UserName", Username)
+            SaveSetting("SMSServer", "Settings", "Password", Protect(Password))
+        End If
         Exit Sub
 
 L0:

@@ -75,6 +75,7 @@ Public Class frmMain
         End If
         Exit Sub
 fillSerials_err:
+        Call Status("")
         Call SystemError("FillSerials")
     End Sub
 
@@ -88,7 +89,7 @@ fillSerials_err:
         gridMessages.Cols.Add()
         gridMessages.Rows(0).Height = 24
         ' These fixed column positions must match the table the service returns.
-        If gridMessages.Cols.Count > 2 Then
+        If gridMessages.Cols.Count > 6 Then
             gridMessages.Cols(0).Visible = False
             gridMessages.Cols(1).Visible = False
             gridMessages.Cols(6).Visible = False
@@ -97,6 +98,7 @@ fillSerials_err:
         End If
         Exit Sub
 FillMessages_err:
+        Call Status("")
         Call SystemError("FillMessages")
     End Sub
 
@@ -108,7 +110,7 @@ FillMessages_err:
 
         MSGBoxTitle = "Seldelio Software SMS Server"
         Username = GetSetting("SMSServer", "Settings", "UserName")
-        Password = GetSetting("SMSServer", "Settings", "Password")
+        Password = Unprotect(GetSetting("SMSServer", "Settings", "Password"))
         LastFrom = GetSetting("SMSServer", "Settings", "LastFrom")
         LastTo = GetSetting("SMSServer", "Settings", "LastTo")
         txtFrom.Text = LastFrom
@@ -152,6 +154,7 @@ FillMessages_err:
         End If
         Exit Sub
 btnAdd_Click_err:
+        Call Status("")
         Call SystemError("btnAdd_Click")
     End Sub
 
@@ -185,15 +188,17 @@ btnAdd_Click_err:
         End If
         Exit Sub
 btnSend_Click_err:
+        Call Status("")
         Call SystemError("btnSend_Click")
     End Sub
 
     Private Sub ReloadTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloadTimer.Tick
         On Error Resume Next
 
-        Call FillSerials()
-        ' Disabling the timer after the refresh makes it fire once per send.
+        ' Disabling the timer before the refresh makes it fire once per send, even while the refresh
+        ' shows an error box.
         ReloadTimer.Enabled = False
+        Call FillSerials()
     End Sub
 
     Private Sub btnToday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToday.Click

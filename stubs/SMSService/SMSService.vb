@@ -1,8 +1,8 @@
 ' Stand-in for the SMS web service (smsservices.asmx) that PSLSMSServices calls, which can't be had
-' here. It answers the client's SOAP 1.1 document/literal calls on 127.0.0.1 only, and keeps its
-' accounts, serials and messages in a DataSet saved as XML, so that they last between runs. Serials
-' are bought credit codes: none is issued here, and a serial is taken only where the data file holds
-' it as issued and not yet registered. No SMS leaves the machine.
+' here. It answers the client's SOAP 1.1 document/literal calls over HTTPS on 127.0.0.1 only, and
+' keeps its accounts, serials and messages in a DataSet saved as XML, so that they last between
+' runs. Serials are bought credit codes: none is issued here, and a serial is taken only where the
+' data file holds it as issued and not yet registered. No SMS leaves the machine.
 ' Usage: mono SMSService.exe PORT DATAFILE
 
 Public Module Program
@@ -14,7 +14,12 @@ Public Module Program
         Console.WriteLine("SMS service stand-in listening on 127.0.0.1:" & args(0))
         Do
             Using client As TcpClient = listener.AcceptTcpClient()
-                service.Answer(client.GetStream())
+                Try
+                    service.Answer(client.GetStream())
+                Catch ex As Exception
+                    ' A client that does not trust the certificate ends the handshake; serve the next.
+                    Console.WriteLine(ex.Message)
+                End Try
             End Using
         Loop
     End Sub
@@ -27,6 +32,7 @@ Public Class Service
     Private Const BadLogin As String = "Invalid user name or password"
     Private ReadOnly Data As New DataSet("SMSData")
     Private ReadOnly DataFile As String
+    Private ReadOnly Certificate As New X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "service.pfx"), "")
 
     Public Sub New(ByVal dataFile As String)
         Me.DataFile = dataFile
@@ -65,18 +71,19 @@ Public Class Service
         Data.AcceptChanges()
     End Sub
 
-    ' Reads one HTTP request (the client sends it through its proxy setting, so the request line
-    ' names the service's own URL), picks the operation by SOAPAction and writes its result, or a
-    ' SOAP fault, as the reply.
+    ' Reads one HTTPS request and writes the reply. The client sends it through its proxy setting:
+    ' it asks for a tunnel to the service's host (CONNECT), then speaks TLS in it with the service's
+    ' test certificate (service.crt). Plain HTTP is not served: its connection is closed unanswered.
+    ' Inside the tunnel it picks the operation by SOAPAction and writes its result, or a SOAP fault.
     Public Sub Answer(ByVal connection As Stream)
-        Dim headers As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        If Not ReadLine(connection).StartsWith("CONNECT ") Then Return
+        ReadHeaders(connection)
+        Send(connection, "200 Connection Established", New Byte() {})
+        Dim tls As New SslStream(connection)
+        tls.AuthenticateAsServer(Certificate)
+        connection = tls
         ReadLine(connection)
-        Dim line As String = ReadLine(connection)
-        While line.Length > 0
-            Dim colon As Integer = line.IndexOf(":"c)
-            headers(line.Substring(0, colon)) = line.Substring(colon + 1).Trim()
-            line = ReadLine(connection)
-        End While
+        Dim headers As Dictionary(Of String, String) = ReadHeaders(connection)
         If headers.ContainsKey("Expect") Then Send(connection, "100 Continue", New Byte() {})
         Dim body(CInt(headers("Content-Length")) - 1) As Byte
         Dim read As Integer = 0
@@ -112,6 +119,17 @@ Public Class Service
         End Try
         Send(connection, status, reply)
     End Sub
+
+    Private Shared Function ReadHeaders(ByVal connection As Stream) As Dictionary(Of String, String)
+        Dim headers As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Dim line As String = ReadLine(connection)
+        While line.Length > 0
+            Dim colon As Integer = line.IndexOf(":"c)
+            headers(line.Substring(0, colon)) = line.Substring(colon + 1).Trim()
+            line = ReadLine(connection)
+        End While
+        Return headers
+    End Function
 
     Private Shared Function ReadLine(ByVal connection As Stream) As String
         Dim line As New List(Of Byte)

@@ -43,7 +43,8 @@ Friend Module Harness
     End Sub
 
     ' Starts the stand-in on a free loopback port with a data file of the test's own (the XML of its
-    ' tables' rows) and points the program's client at it through a proxy setting.
+    ' tables' rows) and points the program's client at it through a proxy setting, trusting the
+    ' stand-in's test certificate.
     Friend Sub StartService(ByVal rows As String)
         Dim file As String = Path.GetTempFileName()
         IO.File.WriteAllText(file, "<SMSData>" & rows & "</SMSData>")
@@ -51,10 +52,12 @@ Friend Module Harness
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
-        Dim exe As String = GetType(SMSService.Program).Assembly.Location
+        Dim exe As String = New Uri(GetType(SMSService.Program).Assembly.CodeBase).LocalPath
         Service = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", exe, port, file)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Service.StandardOutput.ReadLine()
         PSLSMS.Proxy = New WebProxy("127.0.0.1", port)
+        Dim trusted As String = New X509Certificate2(Path.Combine(Path.GetDirectoryName(exe), "service.pfx"), "").GetCertHashString()
+        ServicePointManager.ServerCertificateValidationCallback = Function(sender, cert, chain, errors) cert.GetCertHashString() = trusted
     End Sub
 
     Friend Function Account(ByVal id As Integer, ByVal user As String) As String

@@ -27,6 +27,14 @@ Public Class JobTests
                  ' No credit yet: the grid says why, and the other tabs stay disabled.
                  Assert.Equal("No credit has been added to this account yet", main.gridSerials(1, 0))
                  Assert.False(main.Tabs.TabPages(1).Enabled Or main.Tabs.TabPages(2).Enabled)
+                 ' The password is stored encrypted, and the next start fills it in again.
+                 Assert.NotEqual("pw", GetSetting("SMSServer", "Settings", "Password"))
+                 Dim stored As String = Nothing
+                 ShowMain(Sub(f As Form)
+                              stored = CType(f, frmLogin).txtPassword.Text
+                              CType(f, frmLogin).btnCancel.PerformClick()
+                          End Sub)
+                 Assert.Equal("pw", stored)
              End Sub)
     End Sub
 
@@ -65,6 +73,7 @@ Public Class JobTests
                                                 End Sub, DialogResult.OK, DialogResult.OK, DialogResult.OK)
                  Assert.Equal({"Please specify User name, Password, Name and Email Address", "The user name taken is already taken", "Account created successfully"}, Seen)
                  Assert.Equal("cat", Username)
+                 Assert.NotEqual("pw", GetSetting("SMSServer", "Settings", "Password"))
                  Assert.Equal("No credit has been added to this account yet", main.gridSerials(1, 0))
              End Sub)
     End Sub

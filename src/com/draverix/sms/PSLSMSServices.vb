@@ -17,7 +17,7 @@ Namespace com.draverix.sms
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            Me.Url = "http://sms.textservice.example/smsaccounts/smsservices.asmx"
+            Me.Url = "https://sms.textservice.example/smsaccounts/smsservices.asmx"
         End Sub
         
         '''<remarks/>
