@@ -20,7 +20,7 @@ Public Class frmCreate
         DefaultFrom = txtFrom.Text
 
         If Username.Length = 0 Or Password.Length = 0 Or AccountName.Length = 0 Or Email.Length = 0 Then
-            MsgBox("Please specify User name, Password, Name and Email Address", 64, MSGBoxTitle)
+            MsgBox("Please specify User name, Password, Name and Email Address", MsgBoxStyle.Information, MSGBoxTitle)
             Exit Sub
         End If
 
@@ -35,13 +35,13 @@ Public Class frmCreate
         ' The service reports failure inside the returned string rather than by raising an error,
         ' so any reply without "Error [" counts as success.
         If InStr(ReturnedValue, "Error [") > 0 Then
-            MsgBox(ExtractError(ReturnedValue), 48, MSGBoxTitle)
+            MsgBox(ExtractError(ReturnedValue), MsgBoxStyle.Exclamation, MSGBoxTitle)
         Else
             ' The login is stored only after the service accepts the account, so a failed attempt
             ' leaves any earlier stored login unchanged.
             SaveSetting("SMSServer", "Settings", "UserName", Username)
             SaveSetting("SMSServer", "Settings", "Password", Protect(Password))
-            MsgBox("Account created successfully", 64, MSGBoxTitle)
+            MsgBox("Account created successfully", MsgBoxStyle.Information, MSGBoxTitle)
             LastFrom = DefaultFrom
             ' ESC tells apart a completed sign-up (False) from a cancel (True).
             ESC = False
