@@ -102,7 +102,7 @@ FillMessages_err:
         Call SystemError("FillMessages")
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Errors during load are skipped, so a failed setting read leaves its value unchanged.
         On Error Resume Next
 
@@ -234,10 +234,10 @@ btnSend_Click_err:
     End Sub
 
     Private Sub buyLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles buyLink.LinkClicked
-        On Error GoTo buyLink_LinkClicked
+        On Error GoTo buyLink_LinkClicked_err
         System.Diagnostics.Process.Start("http://www.sms-credits.example/ordersms.htm")
         Exit Sub
-buyLink_LinkClicked:
+buyLink_LinkClicked_err:
         MsgBox("Could not start web browser. Visit http://www.sms-credits.example/ordersms.htm to buy credits.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, MSGBoxTitle)
     End Sub
 
