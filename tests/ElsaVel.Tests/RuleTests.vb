@@ -1,4 +1,4 @@
-' The rules and error paths that the jobs rest on.
+' The rules and error paths that those tasks rest on.
 Public Class RuleTests
 
     <Theory>

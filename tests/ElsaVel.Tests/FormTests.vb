@@ -1,5 +1,5 @@
-' One short test a job, through the program's own forms as the program joins them.
-Public Class JobTests
+' One test for each task the program offers, through its own forms as the program joins them.
+Public Class FormTests
 
     Private Shared Function Message(ByVal id As Integer, ByVal sent As Date, ByVal text As String) As String
         Return String.Format("<Messages><MessageID>{0}</MessageID><AccountID>1</AccountID><Sent>{1:yyyy-MM-ddTHH:mm:ss}</Sent><MessageFrom>441</MessageFrom><MessageTO>442</MessageTO><Message>{2}</Message></Messages>", id, sent.AddHours(12), text)
